@@ -1,0 +1,12 @@
+Imports System.ComponentModel
+Namespace PRIBEVIO
+Partial Public Class Form1
+    Inherits System.Windows.Forms.Form
+
+#Region " Windows Form Designer generated code "
+
+
+#End Region
+
+End Class
+End Namespace

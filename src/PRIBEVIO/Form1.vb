@@ -1,0 +1,206 @@
+Imports System.Data.OleDb
+Namespace PRIBEVIO
+Partial Public Class Form1
+    Inherits System.Windows.Forms.Form
+    ''' <summary>
+    ''' Declared without a value, so it stays Nothing until assigned; any code that opens a
+    ''' connection with it must run after that assignment.
+    ''' </summary>
+    Public connection_string As String
+    ''' <summary>
+    ''' Both connection objects are created with the form, but neither is opened or given a
+    ''' connection string here. The ADO.NET and ADODB connections are separate and do not share
+    ''' state.
+    ''' </summary>
+    Public db_connection As New OleDbConnection
+    Public ado_connection As New ADODB.Connection
+    ''' <summary>
+    ''' Customer and order ids are kept as strings and start empty rather than Nothing, so they can
+    ''' be compared or concatenated without a null check.
+    ''' </summary>
+    Public current_cid As String = ""
+    Public current_oid As String = ""
+    ''' <summary>
+    ''' Public and initialised to 1, so it holds 1 until some other code changes it.
+    ''' </summary>
+    Public kick As Integer = 1
+    ''' <summary>
+    ''' VB array bounds are upper indices, so this holds 501 rows by 3 columns (0..500, 0..2), or
+    ''' 1503 entries. The elements start as Nothing, not as empty strings.
+    ''' </summary>
+    Public language(500, 2) As String
+    ''' <summary>
+    ''' Same layout with 4 columns: 501 × 4 = 2004 entries, all Nothing until filled.
+    ''' </summary>
+    Public properties(500, 3) As String
+#Region " Windows Form Designer generated code "
+
+    ''' <summary>
+    ''' MyBase.New must be the first statement in a VB constructor. No control field below is
+    ''' assigned here, so each stays Nothing until something assigns it.
+    ''' </summary>
+    Public Sub New()
+        MyBase.New()
+    End Sub
+
+    'Required by the Windows Form Designer
+    Private components As System.ComponentModel.IContainer
+
+    ''' <summary>
+    ''' WithEvents means any handler that names one of these fields in a Handles clause is attached
+    ''' and detached automatically whenever the field is assigned. Replacing a control through its
+    ''' field moves those handlers to the new control. Friend lets other code in the same assembly
+    ''' reach the controls directly.
+    ''' </summary>
+    Friend WithEvents find_customer As System.Windows.Forms.TextBox
+    Friend WithEvents find_orders_txt As System.Windows.Forms.TextBox
+    Friend WithEvents lbl_customers As System.Windows.Forms.Label
+    Friend WithEvents lbl_orders As System.Windows.Forms.Label
+    Friend WithEvents btn_orders_find As System.Windows.Forms.Button
+    Friend WithEvents orders_list As System.Windows.Forms.ListView
+    Friend WithEvents MainMenu1 As System.Windows.Forms.MainMenu
+    Friend WithEvents new_customer_button As System.Windows.Forms.Button
+    Friend WithEvents customer_save_button As System.Windows.Forms.Button
+    Friend WithEvents order_new_button As System.Windows.Forms.Button
+    Friend WithEvents order_save_button As System.Windows.Forms.Button
+    Friend WithEvents customers_list As System.Windows.Forms.ListView
+    Friend WithEvents customer_last As System.Windows.Forms.TextBox
+    Friend WithEvents lbl_customer_last As System.Windows.Forms.Label
+    Friend WithEvents lbl_customer_first As System.Windows.Forms.Label
+    Friend WithEvents Label1 As System.Windows.Forms.Label
+    Friend WithEvents customer_company As System.Windows.Forms.TextBox
+    Friend WithEvents lbl_customer_address As System.Windows.Forms.Label
+    Friend WithEvents customer_address As System.Windows.Forms.TextBox
+    Friend WithEvents lbl_customer_city As System.Windows.Forms.Label
+    Friend WithEvents customer_city As System.Windows.Forms.TextBox
+    Friend WithEvents lbl_customer_state As System.Windows.Forms.Label
+    Friend WithEvents customer_state As System.Windows.Forms.TextBox
+    Friend WithEvents lbl_customer_zip As System.Windows.Forms.Label
+    Friend WithEvents customer_zip As System.Windows.Forms.TextBox
+    Friend WithEvents lbl_customer_phones As System.Windows.Forms.Label
+    Friend WithEvents customer_phone_1 As System.Windows.Forms.TextBox
+    Friend WithEvents customer_phone_2 As System.Windows.Forms.TextBox
+    Friend WithEvents customer_phone_3 As System.Windows.Forms.TextBox
+    Friend WithEvents lbl_info_1 As System.Windows.Forms.Label
+    Friend WithEvents lbl_customer_email As System.Windows.Forms.Label
+    Friend WithEvents customer_email As System.Windows.Forms.TextBox
+    Friend WithEvents lbl_customer_www As System.Windows.Forms.Label
+    Friend WithEvents customer_www As System.Windows.Forms.TextBox
+    Friend WithEvents lbl_card_type As System.Windows.Forms.Label
+    Friend WithEvents lbl_customer_card_number As System.Windows.Forms.Label
+    Friend WithEvents lbl_customer_card_expire As System.Windows.Forms.Label
+    Friend WithEvents customer_card_type_1 As System.Windows.Forms.TextBox
+    Friend WithEvents lbl_customer_type As System.Windows.Forms.Label
+    Friend WithEvents customer_type As System.Windows.Forms.TextBox
+    Friend WithEvents lbl_customer_memo As System.Windows.Forms.Label
+    Friend WithEvents customer_memo As System.Windows.Forms.TextBox
+    Friend WithEvents status_bar As System.Windows.Forms.StatusBar
+    Friend WithEvents lbl_order_delivery As System.Windows.Forms.Label
+    Friend WithEvents lbl_order_order As System.Windows.Forms.Label
+    Friend WithEvents order_pickup As System.Windows.Forms.CheckBox
+    Friend WithEvents order_paid As System.Windows.Forms.CheckBox
+    Friend WithEvents order_delivery_date As System.Windows.Forms.DateTimePicker
+    Friend WithEvents order_order_date As System.Windows.Forms.DateTimePicker
+    Friend WithEvents order_name As System.Windows.Forms.TextBox
+    Friend WithEvents order_company As System.Windows.Forms.TextBox
+    Friend WithEvents order_address As System.Windows.Forms.TextBox
+    Friend WithEvents order_city As System.Windows.Forms.TextBox
+    Friend WithEvents order_state As System.Windows.Forms.TextBox
+    Friend WithEvents order_zip As System.Windows.Forms.TextBox
+    Friend WithEvents order_phone_1 As System.Windows.Forms.TextBox
+    Friend WithEvents order_phone_2 As System.Windows.Forms.TextBox
+    Friend WithEvents order_phone_3 As System.Windows.Forms.TextBox
+    Friend WithEvents order_product As System.Windows.Forms.TextBox
+    Friend WithEvents order_price As System.Windows.Forms.TextBox
+    Friend WithEvents order_delivery_amount As System.Windows.Forms.TextBox
+    Friend WithEvents order_tax As System.Windows.Forms.TextBox
+    Friend WithEvents order_total As System.Windows.Forms.TextBox
+    Friend WithEvents order_message As System.Windows.Forms.TextBox
+    Friend WithEvents order_instructions As System.Windows.Forms.TextBox
+    Friend WithEvents lbl_order_price As System.Windows.Forms.Label
+    Friend WithEvents lbl_order_delivery_amount As System.Windows.Forms.Label
+    Friend WithEvents lbl_order_tax As System.Windows.Forms.Label
+    Friend WithEvents lbl_order_total As System.Windows.Forms.Label
+    Friend WithEvents lbl_order_name As System.Windows.Forms.Label
+    Friend WithEvents lbl_order_company As System.Windows.Forms.Label
+    Friend WithEvents lbl_order_address As System.Windows.Forms.Label
+    Friend WithEvents lbl_order_city As System.Windows.Forms.Label
+    Friend WithEvents lbl_order_state As System.Windows.Forms.Label
+    Friend WithEvents lbl_order_zip As System.Windows.Forms.Label
+    Friend WithEvents lbl_order_phones As System.Windows.Forms.Label
+    Friend WithEvents lbl_order_products As System.Windows.Forms.Label
+    Friend WithEvents lbl_order_message As System.Windows.Forms.Label
+    Friend WithEvents lbl_order_instructions As System.Windows.Forms.Label
+    Friend WithEvents order_products_code As System.Windows.Forms.TextBox
+    Friend WithEvents orders_message_code As System.Windows.Forms.TextBox
+    Friend WithEvents order_code_instructions As System.Windows.Forms.TextBox
+    ''' <summary>
+    ''' Handles clauses must use the field names exactly as spelled, so renaming this field or
+    ''' menu_ordere_delete also means updating every handler that refers to it.
+    ''' </summary>
+    Friend WithEvents order_dublicate As System.Windows.Forms.Button
+    Friend WithEvents order_print As System.Windows.Forms.Button
+    Friend WithEvents customer_first As System.Windows.Forms.TextBox
+    Friend WithEvents customer_info As System.Windows.Forms.TextBox
+    Friend WithEvents customer_card_type_2 As System.Windows.Forms.TextBox
+    ''' <summary>
+    ''' Each card slot has a matching type, number and expiry field carrying the same _1 or _2
+    ''' suffix. Code that reads one slot should use the same suffix for all three.
+    ''' </summary>
+    Friend WithEvents customer_card_expire_1 As System.Windows.Forms.DateTimePicker
+    Friend WithEvents customer_card_expire_2 As System.Windows.Forms.DateTimePicker
+    Friend WithEvents customer_card_number_1 As System.Windows.Forms.TextBox
+    Friend WithEvents customer_card_number_2 As System.Windows.Forms.TextBox
+    Friend WithEvents menu_file As System.Windows.Forms.MenuItem
+    Friend WithEvents menu_file_open As System.Windows.Forms.MenuItem
+    Friend WithEvents menu_file_exit As System.Windows.Forms.MenuItem
+    Friend WithEvents menu_customer As System.Windows.Forms.MenuItem
+    Friend WithEvents menu_customer_new As System.Windows.Forms.MenuItem
+    Friend WithEvents menu_customer_save As System.Windows.Forms.MenuItem
+    Friend WithEvents menu_customer_update As System.Windows.Forms.MenuItem
+    Friend WithEvents menu_customer_delete As System.Windows.Forms.MenuItem
+    Friend WithEvents menu_order As System.Windows.Forms.MenuItem
+    Friend WithEvents order_new As System.Windows.Forms.MenuItem
+    Friend WithEvents menu_order_save As System.Windows.Forms.MenuItem
+    Friend WithEvents menu_order_update As System.Windows.Forms.MenuItem
+    Friend WithEvents menu_ordere_delete As System.Windows.Forms.MenuItem
+    Friend WithEvents menu_print As System.Windows.Forms.MenuItem
+    Friend WithEvents menu_print_work_order As System.Windows.Forms.MenuItem
+    Friend WithEvents menu_print_invoice As System.Windows.Forms.MenuItem
+    Friend WithEvents menu_print_message_card As System.Windows.Forms.MenuItem
+    Friend WithEvents menu_report As System.Windows.Forms.MenuItem
+    Friend WithEvents menu_report_customer As System.Windows.Forms.MenuItem
+    Friend WithEvents menu_report_invoice As System.Windows.Forms.MenuItem
+    Friend WithEvents menu_report_monthly As System.Windows.Forms.MenuItem
+    Friend WithEvents menu_report_yearly As System.Windows.Forms.MenuItem
+    Friend WithEvents menu_about As System.Windows.Forms.MenuItem
+    Friend WithEvents menu_about_software As System.Windows.Forms.MenuItem
+    Friend WithEvents menu_about_company As System.Windows.Forms.MenuItem
+    Friend WithEvents menu_setup As System.Windows.Forms.MenuItem
+    Friend WithEvents menu_setup_database As System.Windows.Forms.MenuItem
+    Friend WithEvents menu_setup_properties As System.Windows.Forms.MenuItem
+    Friend WithEvents menu_setup_language As System.Windows.Forms.MenuItem
+    Friend WithEvents menu_setup_products As System.Windows.Forms.MenuItem
+    Friend WithEvents menu_setup_messages As System.Windows.Forms.MenuItem
+    Friend WithEvents menu_setup_instructions As System.Windows.Forms.MenuItem
+    Friend WithEvents menu_setup_templates As System.Windows.Forms.MenuItem
+    Friend WithEvents menu_setup_deliveries As System.Windows.Forms.MenuItem
+    Friend WithEvents menu_setup_store As System.Windows.Forms.MenuItem
+    Friend WithEvents MenuItem1 As System.Windows.Forms.MenuItem
+    Friend WithEvents tax_menu As System.Windows.Forms.MenuItem
+    Friend WithEvents product_lookup_btn As System.Windows.Forms.Button
+    Friend WithEvents message_lookup_btn As System.Windows.Forms.Button
+    Friend WithEvents instruction_lookup_btn As System.Windows.Forms.Button
+    Friend WithEvents Label2 As System.Windows.Forms.Label
+    Friend WithEvents paste_above As System.Windows.Forms.Button
+    Friend WithEvents MenuItem2 As System.Windows.Forms.MenuItem
+    ''' <summary>
+    ''' Declared after the other price boxes (price, delivery amount, tax, total). Field order here
+    ''' says nothing about where it appears on screen or in any calculation.
+    ''' </summary>
+    Friend WithEvents order_discount As System.Windows.Forms.TextBox
+
+#End Region
+
+End Class
+End Namespace
