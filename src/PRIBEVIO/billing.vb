@@ -73,6 +73,55 @@ Public Class billing
         End Try
     End Function
 
+    ''' <summary>
+    ''' The orders that loadcustomers selects: dated from date_from to date_to, in the payment states
+    ''' whose boxes are checked (all of them when none is). The two dates are its first parameters.
+    ''' </summary>
+    Function orders_command(ByVal select_text As String) As OleDb.OleDbCommand
+        Dim states As New List(Of String)
+        If paidchk.Checked Then states.Add("opaid LIKE 'True'")
+        If unpaidchk.Checked Then states.Add("opaid LIKE 'False'")
+        If badchk.Checked Then states.Add("opaid LIKE 'Bad'")
+        select_text = select_text & " WHERE (odate BETWEEN ? AND ?)"
+        If states.Count > 0 Then select_text = select_text & " AND (" & String.Join(" OR ", states) & ")"
+        Dim command As New OleDb.OleDbCommand(select_text, myCaller.db_connection)
+        command.Parameters.AddWithValue("?", CDate(date_from.Text))
+        command.Parameters.AddWithValue("?", CDate(date_to.Text))
+        Return command
+    End Function
+
+    Function orders_sum(ByVal orders As System.Data.DataSet) As String
+        Dim total As Double = 0
+        For Each order As System.Data.DataRow In orders.Tables(0).Rows
+            total += Val(myCaller.null_killer(order("ototal")))
+        Next
+        Return String.Format(myCaller.property_get("currency_format", 1), total)
+    End Function
+
+    Function period_total()
+        Try
+            total_dataset.Clear()
+            total_dataAdapter = New OleDb.OleDbDataAdapter(orders_command("SELECT ototal FROM orders"))
+            total_dataAdapter.Fill(total_dataset)
+            total_all.Text = orders_sum(total_dataset)
+        Catch ex As Exception
+            MsgBox("error in period_total " & ex.Message)
+        End Try
+    End Function
+
+    ' Loads the selected customer's orders under the same filters, and their total.
+    Function findcid()
+        o_DataSet.Clear()
+        Dim command As OleDb.OleDbCommand = orders_command("SELECT * FROM orders")
+        command.CommandText = command.CommandText & " AND cid = ? ORDER BY odate"
+        command.Parameters.AddWithValue("?", info_grid.SelectedRows(0).Cells("cid").Value)
+        o_DataAdapter = New OleDb.OleDbDataAdapter(command)
+        o_DataAdapter.TableMappings.Add("Table", "orders")
+        o_DataAdapter.Fill(o_DataSet)
+        orders_grid.DataSource = o_DataSet.Tables(0)
+        total_orders.Text = orders_sum(o_DataSet)
+    End Function
+
     Private Sub info_grid_SelectionChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles info_grid.SelectionChanged
         Try
             findcid()
