@@ -16,9 +16,27 @@ Public MustInherit Class Shop
     Public Shared ReadOnly Folder As String = Application.StartupPath
     Public ReadOnly Messages As New List(Of String)
 
-    ' A fresh database1.mdb from the build's copy, then the changes a test makes to it.
+    ' Each modal window (a message box or a dialog) that opens is noted by its text, handed to
+    ' Answer, then closed.
+    Public Answer As Action(Of Form)
+    Private ReadOnly timer As New Timer With {.Interval = 50}
+
+    ' A fresh database1.mdb from the build's copy; the test makes its changes to it.
     Public Sub New()
         File.Copy(Path.Combine(Folder, "pristine.mdb"), Path.Combine(Folder, "database1.mdb"), True)
+        AddHandler timer.Tick, AddressOf CloseModal
+        timer.Start()
+    End Sub
+
+    Private Sub CloseModal(ByVal sender As Object, ByVal e As EventArgs)
+        For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
+            If f.Modal Then
+                Dim text As FieldInfo = f.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance)
+                Messages.Add(If(text Is Nothing, f.Text, CStr(text.GetValue(f))))
+                If Answer IsNot Nothing Then Answer(f)
+                f.Close()
+            End If
+        Next
     End Sub
 
     Public Shared Function Sql(ByVal query As String, Optional ByVal file As String = "database1.mdb") As Object
@@ -28,33 +46,18 @@ Public MustInherit Class Shop
         End Using
     End Function
 
-    Public Function Start() As Form1
+    ' Opens the main window through its default instance, as Sub Main does.
+    Public Shared Function Start() As Form1
         Dim form As Form1 = My.Forms.Form1
-        Answering(AddressOf form.Show)
+        form.Show()
+        Application.DoEvents()
         Return form
     End Function
 
-    ' Runs the action; each modal window that it opens is noted by its text, handed to answer,
-    ' then closed.
-    Public Sub Answering(ByVal action As Action, Optional ByVal answer As Action(Of Form) = Nothing)
-        Dim timer As New Timer With {.Interval = 50}
-        AddHandler timer.Tick, Sub()
-                                   For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
-                                       If f.Modal Then
-                                           Dim text As FieldInfo = f.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance)
-                                           Messages.Add(If(text Is Nothing, f.Text, CStr(text.GetValue(f))))
-                                           If answer IsNot Nothing Then answer(f)
-                                           f.Close()
-                                       End If
-                                   Next
-                               End Sub
-        timer.Start()
-        Try
-            action()
-            Application.DoEvents()
-        Finally
-            timer.Dispose()
-        End Try
+    ' A key pressed in a control, as its KeyDown handlers see it (there is no window manager to
+    ' route a real key press).
+    Public Shared Sub Press(ByVal control As Control, ByVal key As Keys)
+        GetType(Control).GetMethod("OnKeyDown", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(control, {New KeyEventArgs(key)})
     End Sub
 
     Public Shared Function Opened(Of T As Form)() As T
@@ -62,6 +65,7 @@ Public MustInherit Class Shop
     End Function
 
     Public Sub Dispose() Implements IDisposable.Dispose
+        timer.Dispose()
         For Each f As Form In Application.OpenForms.Cast(Of Form).Reverse().ToList()
             f.Close()
         Next

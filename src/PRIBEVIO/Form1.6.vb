@@ -19,8 +19,8 @@ Partial Public Class Form1
             While jReader_od.Read
                 order_name.Text = null_killer(jReader_od.Item("oname"))
                 order_company.Text = null_killer(jReader_od.Item("ocompany"))
-                order_delivery_date.Text = null_killer(jReader_od.Item("oddate"))
-                order_order_date.Text = null_killer(jReader_od.Item("odate"))
+                order_delivery_date.Value = jReader_od.Item("oddate")
+                order_order_date.Value = jReader_od.Item("odate")
                 order_address.Text = null_killer(jReader_od.Item("oaddress"))
                 order_city.Text = null_killer(jReader_od.Item("ocity"))
                 order_state.Text = null_killer(jReader_od.Item("ostate"))

@@ -116,10 +116,10 @@ Partial Public Class Form1
             customer_card_type_1.Text = ""
             customer_card_number_1.Text = ""
             ' Card expiry defaults to two months after today.
-            customer_card_expire_1.Text = Date.Today.AddMonths(2)
+            customer_card_expire_1.Value = Date.Today.AddMonths(2)
             customer_card_type_2.Text = ""
             customer_card_number_2.Text = ""
-            customer_card_expire_2.Text = Date.Today.AddMonths(2)
+            customer_card_expire_2.Value = Date.Today.AddMonths(2)
             customer_memo.Text = ""
         Catch
         End Try
@@ -129,9 +129,9 @@ Partial Public Class Form1
 
     Function clear_order()
         Try
-            order_order_date.Text = System.DateTime.Today
+            order_order_date.Value = System.DateTime.Today
             ' Delivery defaults to the day after the order date.
-            order_delivery_date.Text = Date.Today.AddDays(1)
+            order_delivery_date.Value = Date.Today.AddDays(1)
             order_pickup.Checked = False
             order_paid.Checked = False
             order_name.Text = ""
@@ -684,7 +684,9 @@ Partial Public Class Form1
     End Sub
 
     Private Sub order_dublicate_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles order_dublicate.Click
-
+        ' The order on screen is saved again as a new order of the selected customer.
+        save_order(selected_cid())
+        build_orders(selected_cid())
     End Sub
 
     Private Sub menu_print_work_order_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles menu_print_work_order.Click
