@@ -60,4 +60,84 @@ Public Class SetupTests
         Assert.Equal("spanish", form.property_get("language", 1))
         Assert.Empty(Messages)
     End Sub
+
+    <Fact>
+    Public Sub File_open_points_the_next_start_at_another_database_and_blank_goes_back()
+        IO.File.Copy(IO.Path.Combine(Folder, "database1.mdb"), IO.Path.Combine(Folder, "other.mdb"), True)
+        Sql("INSERT INTO cus (clast, cfirst) VALUES ('Far', 'Away')", "other.mdb")
+        Dim form As Form1 = Start()
+        form.menu_file_open.PerformClick()
+        Opened(Of network_open)().TextBox1.Text = IO.Path.Combine(Folder, "other.mdb")
+        Opened(Of network_open)().Button1.PerformClick()
+        form.Close()
+        form = Start()
+        form.find_customer.Text = "Far"
+        Assert.Equal(1, form.customers_list.Items.Count)
+
+        form.menu_file_open.PerformClick()
+        Opened(Of network_open)().TextBox1.Text = ""
+        Opened(Of network_open)().Button1.PerformClick()
+        form.Close()
+        form = Start()
+        form.find_customer.Text = "Far"
+        Assert.Empty(form.customers_list.Items)
+        Assert.Empty(Messages)
+    End Sub
+
+    <Fact>
+    Public Sub About_menus_open_their_windows()
+        Dim form As Form1 = Start()
+        form.menu_about_software.PerformClick()
+        Assert.Equal(form.Text, Opened(Of sfware)().title_label.Text)
+        form.menu_about_company.PerformClick()
+        Assert.Equal("http://www.vendor.example", Opened(Of company)().address_label.Text)
+    End Sub
+
+    ' Mono throws when the window that it is showing closes itself while loading, as the trial
+    ' check makes it do; the program ends all the same.
+    Private Shared Function StartExpired() As Form1
+        Dim form As Form1 = My.Forms.Form1
+        Assert.Throws(Of NullReferenceException)(AddressOf form.Show)
+        Return form
+    End Function
+
+    Private Shared Sub ManyCustomers()
+        Sql("WITH RECURSIVE n(i) AS (SELECT 1 UNION ALL SELECT i + 1 FROM n WHERE i < 201) INSERT INTO cus (clast, cfirst) SELECT 'Doe', 'J' || i FROM n")
+    End Sub
+
+    <Fact>
+    Public Sub A_search_listing_over_200_customers_ends_the_trial_at_the_next_start()
+        ManyCustomers()
+        Dim form As Form1 = Start()
+        form.find_customer.Text = "Doe"
+        Assert.Equal(201, form.customers_list.Items.Count)
+        Assert.Equal("0", Sql("SELECT extra FROM property WHERE property_name = 'unlock_code'"))
+        form.Close()
+
+        Assert.True(StartExpired().IsDisposed)
+        Assert.StartsWith("Thank you for using the trial version", Messages(0))
+        Assert.Equal("Enter Code", Messages(1))
+    End Sub
+
+    <Fact>
+    Public Sub A_wrong_code_keeps_an_expired_trial_expired()
+        ManyCustomers()
+        Dim form As Form1 = Start()
+        form.find_customer.Text = "Doe"
+        form.MenuItem1.PerformClick()
+        Opened(Of unlock_code)().code_box.Text = "1234"
+        Opened(Of unlock_code)().save_btn.PerformClick()
+        Assert.Equal("1234", Sql("SELECT property_value FROM property WHERE property_name = 'unlock_code'"))
+        form.Close()
+
+        Answer = Sub(dialog)
+                     If TypeOf dialog Is unlock_code Then
+                         CType(dialog, unlock_code).code_box.Text = "4321"
+                         CType(dialog, unlock_code).save_btn.PerformClick()
+                     End If
+                 End Sub
+        Assert.True(StartExpired().IsDisposed)
+        Assert.Equal("4321", Sql("SELECT property_value FROM property WHERE property_name = 'unlock_code'"))
+        Assert.True(StartExpired().IsDisposed)
+    End Sub
 End Class

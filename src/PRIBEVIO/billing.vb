@@ -38,6 +38,9 @@ Public Class billing
     Function loadcustomers()
         Dim m_adapt As String
         Try
+            ' Mono's grid does not follow rows refilled into the table that it shows, so the
+            ' table is refilled unbound.
+            info_grid.DataSource = Nothing
             m_DataSet.Clear()
             m_adapt = "select cus.* from cus where (cus.cid = ANY "
             ' The dates go in as # literals and BETWEEN includes both end dates.
@@ -111,6 +114,7 @@ Public Class billing
 
     ' Loads the selected customer's orders under the same filters, and their total.
     Function findcid()
+        orders_grid.DataSource = Nothing
         o_DataSet.Clear()
         Dim command As OleDb.OleDbCommand = orders_command("SELECT * FROM orders")
         command.CommandText = command.CommandText & " AND cid = ? ORDER BY odate"

@@ -1,1 +1,0 @@
-dotnet build tests -c Release 2>&1 | grep -E " error |rror\(s\)" | sed 's/\[.*//' | sort -u; (cd tests/bin/Release/net48 && MONO_IOMAP=all timeout 600 xvfb-run -a mono xunit.console.exe Tests.dll "$@")
