@@ -125,4 +125,17 @@ Public Class CustomerTests
         Assert.Empty(form.customers_list.Items)
         Assert.Empty(Messages)
     End Sub
+
+    <Fact>
+    Public Sub Update_of_a_row_gone_from_the_table_is_reported()
+        Dim form As Form1 = WithCustomers()
+        form.find_customer.Text = "Smith J"
+        Sql("DELETE FROM cus")
+        Sql("DELETE FROM orders")
+        form.menu_customer_update.PerformClick()
+        Assert.StartsWith("update_customer", Messages.Single())
+        form.menu_order_update.PerformClick()
+        Assert.StartsWith("error update_order", form.status_bar.Text)
+        Assert.Equal(0L, Sql("SELECT COUNT(*) FROM cus"))
+    End Sub
 End Class

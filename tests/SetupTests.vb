@@ -140,4 +140,13 @@ Public Class SetupTests
         Assert.Equal("4321", Sql("SELECT property_value FROM property WHERE property_name = 'unlock_code'"))
         Assert.True(StartExpired().IsDisposed)
     End Sub
+
+    <Fact>
+    Public Sub A_missing_database_offers_the_network_setup()
+        Sql("UPDATE property SET property_value = '" & IO.Path.Combine(Folder, "missing.mdb") & "' WHERE property_name = 'db_location'")
+        Start()
+        Assert.StartsWith("An error occured in Form1_Load", Messages.Single())
+        Assert.NotNull(Opened(Of network_open)())
+        Assert.False(IO.File.Exists(IO.Path.Combine(Folder, "missing.mdb")))
+    End Sub
 End Class
