@@ -1,5 +1,4 @@
 Imports System.IO
-Imports System.Linq
 Imports System.Reflection
 Imports Mono.Data.Sqlite
 
@@ -21,7 +20,8 @@ Public MustInherit Class Shop
     Public Answer As Action(Of Form)
     Private ReadOnly timer As New Timer With {.Interval = 50}
 
-    ' A fresh database1.mdb from the build's copy; the test makes its changes to it.
+    ' A fresh database1.mdb, copied from one made from database1.sql; the test makes its changes
+    ' to it.
     Public Sub New()
         File.Copy(Path.Combine(Folder, "pristine.mdb"), Path.Combine(Folder, "database1.mdb"), True)
         AddHandler timer.Tick, AddressOf CloseModal
