@@ -105,10 +105,6 @@ Public Class Recordset
         End While
     End Sub
 
-    Public Sub MoveLast()
-        position = rows.Count - 1
-    End Sub
-
     Public Sub Update()
         Dim row As Object() = rows(position)
         Dim values As List(Of Object) = changed.ConvertAll(Function(c) row(Column(c)))

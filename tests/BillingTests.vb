@@ -45,6 +45,17 @@ Public Class BillingTests
         Find(billing, True, False, False)
         Assert.Equal({"Jones"}, Column(billing.info_grid, "clast"))
         Assert.Equal("5.00", billing.total_all.Text)
+
+        ' On a day-first machine the chosen dates still mean the same days.
+        billing.date_to.Value = New Date(2026, 3, 10)
+        Dim culture As Globalization.CultureInfo = Threading.Thread.CurrentThread.CurrentCulture
+        Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("en-GB")
+        Try
+            Find(billing, False, False, False)
+        Finally
+            Threading.Thread.CurrentThread.CurrentCulture = culture
+        End Try
+        Assert.Equal({"Smith", "Jones"}, Column(billing.info_grid, "clast"))
         Assert.Empty(Messages)
     End Sub
 
@@ -64,6 +75,7 @@ Public Class BillingTests
     <Fact>
     Public Sub Print_writes_the_numbered_invoice_and_stamps_its_orders()
         Dim billing As billing = Report()
+        Sql("UPDATE orders SET oddate = NULL WHERE oid = 2")
         Find(billing, False, True, False)
         billing.print_one.PerformClick()
         Dim html As String = File.ReadAllText(Path.Combine(Folder, "invoice1.html"))

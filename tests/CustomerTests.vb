@@ -14,6 +14,7 @@ Public Class CustomerTests
     <Fact>
     Public Sub Find_by_last_name_and_by_last_first_while_typing_or_on_enter()
         Dim form As Form1 = WithCustomers()
+        Sql("INSERT INTO orders (cid, oname, ocity) VALUES (1, 'Undated', 'Dover')")
         form.find_customer.Text = "Smi"
         Assert.Equal({"Smith Anna", "Smith John"}, Names(form.customers_list))
         Assert.Equal("Anna", form.customer_first.Text)
@@ -21,8 +22,11 @@ Public Class CustomerTests
         form.find_customer.Text = "Smith J"
         Assert.Equal({"Smith John"}, Names(form.customers_list))
         Assert.Equal("Salem", form.customer_city.Text)
-        Assert.Equal({"New", "Old"}, form.orders_list.Items.Cast(Of ListViewItem).Select(Function(i) i.Text).ToArray())
+        Assert.Equal({"New", "Old", "Undated"}, form.orders_list.Items.Cast(Of ListViewItem).Select(Function(i) i.Text).ToArray())
+        Assert.Equal("", form.orders_list.Items(2).SubItems(1).Text)
         Assert.Equal("New", form.order_name.Text)
+        form.orders_list.Items(2).Selected = True
+        Assert.Equal("Dover", form.order_city.Text)
 
         form.customers_list.Clear()
         Press(form.find_customer, Keys.Return)

@@ -73,6 +73,8 @@ Public Class OrderTests
         form.order_discount.Text = "2.5"
         Leave(form.order_discount)
         Assert.Equal(60.0, CDbl(form.order_price.Text), 6)
+        Leave(form.order_discount)
+        Assert.Equal(60.0, CDbl(form.order_price.Text), 6)
 
         form.properties(Enumerable.Range(0, 500).First(Function(i) form.properties(i, 0) = "tax_delivery"), 1) = "False"
         Leave(form.order_delivery_amount)

@@ -48,6 +48,16 @@ Public Class PrintTests
     <Fact>
     Public Sub Invoice_prints_the_order_and_raises_the_invoice_number()
         Dim form As Form1 = WithOrder()
+        Dim template As Integer = Enumerable.Range(0, 500).First(Function(i) form.properties(i, 0) = "main_invoice_template")
+        Dim name As String = form.properties(template, 1)
+        form.properties(template, 1) = "missing.html"
+        form.menu_print_invoice.PerformClick()
+        Assert.Equal({"error in menu_print_main_invoice"}, Messages)
+        Assert.Null(Opened(Of explorer_form)())
+        Assert.Equal("1", form.property_get("current_invoice_number", 1))
+
+        Messages.Clear()
+        form.properties(template, 1) = name
         form.menu_print_invoice.PerformClick()
         Dim html As String = Printout()
         Assert.Contains("Invoice 1</h3>", html)

@@ -144,7 +144,7 @@ Public Class SetupTests
     <Fact>
     Public Sub A_missing_database_offers_the_network_setup()
         Sql("UPDATE property SET property_value = '" & IO.Path.Combine(Folder, "missing.mdb") & "' WHERE property_name = 'db_location'")
-        Start()
+        Assert.NotNull(Start().customers_list)
         Assert.StartsWith("An error occured in Form1_Load", Messages.Single())
         Assert.NotNull(Opened(Of network_open)())
         Assert.False(IO.File.Exists(IO.Path.Combine(Folder, "missing.mdb")))

@@ -683,12 +683,12 @@ namespace ForzaSpeedometer
                 _tickState = "Calculating Implicit Pivot Mathematical Needle Array";
                 float nLinearRatio = (float)Math.Pow(s_rpmSmooth, drawLayout.nLinearFactor);
                 float angleInterpolated = Lerp(drawLayout.nStartAngle, drawLayout.nEndAngle, nLinearRatio);
-                angleInterpolated = Math.Min(angleInterpolated, drawLayout.nEndAngle);
+                angleInterpolated = drawLayout.nEndAngle >= drawLayout.nStartAngle ? Math.Min(angleInterpolated, drawLayout.nEndAngle) : Math.Max(angleInterpolated, drawLayout.nEndAngle);
 
                 if (rawTargetRpm >= 0.98f && !isSweeping)
                 {
                     angleInterpolated = drawLayout.nEndAngle;
-                    float wobbleT = Game.GameTime * LERP_SPEED;
+                    float wobbleT = Game.GameTime / 1000f * drawLayout.wobbleSpeed;
                     float wobbleMath = (float)(Math.Sin(wobbleT) * 0.5 + Math.Sin(wobbleT * 2.1) * 0.5)
                                        * drawLayout.wobbleAmp;
                     angleInterpolated -= Math.Abs(wobbleMath);

@@ -12,7 +12,6 @@ Partial Public Class Form1
             ado_connection.ConnectionString = connection_string
             db_connection.Open()
             ado_connection.Open()
-            InitializeComponent()
             ' Properties must load before anything calls property_get, because property_get only
             ' searches this in-memory array.
             property_populate()
@@ -71,12 +70,16 @@ Partial Public Class Form1
             While read.Read()
                 db_location = null_killer(read.Item("property_value"))
                 If Trim(db_location = "") Then
+                    read.Close()
+                    path_connection.Close()
                     Return original_string
                 End If
             End While
             read.Close()
             command = Nothing
             path_connection.Close()
+            ' With no db_location row the local database stays in use.
+            If db_location = "" Then Return original_string
             original_string = "provider=Microsoft.Jet.OLEDB.4.0;Data Source=" + db_location + ";User ID=Admin;Password=;Mode=ReadWrite;"
             Return original_string
         Catch ex As Exception
@@ -324,8 +327,8 @@ Partial Public Class Form1
                 lvi.Text = null_killer(read.Item("oname"))
                 od = null_killer(read.Item("oddate"))
                 ' Dates are shown in the short date format of the current Windows culture; orders
-                ' come newest first.
-                od = FormatDateTime(od, DateFormat.ShortDate)
+                ' come newest first. An order without a date shows an empty date.
+                If od <> "" Then od = FormatDateTime(od, DateFormat.ShortDate)
                 lvi.SubItems.Add(null_killer(od))
                 lvi.SubItems.Add(null_killer(read.Item("oid")))
                 orders_list.Items.Add(lvi)

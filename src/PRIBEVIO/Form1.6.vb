@@ -19,8 +19,9 @@ Partial Public Class Form1
             While jReader_od.Read
                 order_name.Text = null_killer(jReader_od.Item("oname"))
                 order_company.Text = null_killer(jReader_od.Item("ocompany"))
-                order_delivery_date.Value = jReader_od.Item("oddate")
-                order_order_date.Value = jReader_od.Item("odate")
+                ' An order without a date shows the current date, as an empty picker does.
+                order_delivery_date.Value = If(IsDBNull(jReader_od.Item("oddate")), Now, jReader_od.Item("oddate"))
+                order_order_date.Value = If(IsDBNull(jReader_od.Item("odate")), Now, jReader_od.Item("odate"))
                 order_address.Text = null_killer(jReader_od.Item("oaddress"))
                 order_city.Text = null_killer(jReader_od.Item("ocity"))
                 order_state.Text = null_killer(jReader_od.Item("ostate"))
@@ -114,9 +115,8 @@ Partial Public Class Form1
             db_tmp.Fields("cmemo").Value = empty_filler(customer_memo.Text)
             'end datebase work
             db_tmp.Update()
-            ' The returned cid is read from whatever row is last after Update, so the new row must
-            ' sort last in "cus".
-            db_tmp.MoveLast()
+            ' After Update the new row is still the current one, so its cid is read from it, not
+            ' from whatever row sorts last in "cus".
             'get cid
             customer_id = db_tmp.Fields("cid").Value
             'close
@@ -175,8 +175,7 @@ Partial Public Class Form1
             db_tmp.Fields("omessage").Value = empty_filler(order_message.Text)
             db_tmp.Fields("oinstructions").Value = empty_filler(order_instructions.Text)
             db_tmp.Update()
-            ' As with customers, the new oid is taken from the last row after Update.
-            db_tmp.MoveLast()
+            ' As with customers, the new oid is taken from the new row itself after Update.
             order_id = db_tmp.Fields("oid").Value()
             'end datebase work
             'close

@@ -62,10 +62,11 @@ Partial Public Class Form1
                         order_discount.Text = ""
                     Else
                         ' If no discount name matches, the typed text itself is subtracted as an
-                        ' amount, so "5" takes 5 off. Text that is neither a name nor a number
+                        ' amount once, so "5" takes 5 off. Text that is neither a name nor a number
                         ' throws into the empty Catch, which skips calculate_tax and leaves the
                         ' price unchanged.
                         order_price.Text = CType(Convert.ToDouble(order_price.Text) - Convert.ToDouble(order_discount.Text), String)
+                        order_discount.Text = ""
                     End If
                 End If
             End If

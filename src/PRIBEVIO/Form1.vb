@@ -36,11 +36,12 @@ Partial Public Class Form1
 #Region " Windows Form Designer generated code "
 
     ''' <summary>
-    ''' MyBase.New must be the first statement in a VB constructor. No control field below is
-    ''' assigned here, so each stays Nothing until something assigns it.
+    ''' MyBase.New must be the first statement in a VB constructor. InitializeComponent then
+    ''' creates the controls, so they exist even when Load cannot open the database.
     ''' </summary>
     Public Sub New()
         MyBase.New()
+        InitializeComponent()
     End Sub
 
     'Required by the Windows Form Designer

@@ -43,8 +43,9 @@ Public Class billing
             info_grid.DataSource = Nothing
             m_DataSet.Clear()
             m_adapt = "select cus.* from cus where (cus.cid = ANY "
-            ' The dates go in as # literals and BETWEEN includes both end dates.
-            m_adapt = m_adapt & "(SELECT orders.cid FROM orders where (orders.odate BETWEEN #" & CDate(date_from.Text) & "# AND #" & CDate(date_to.Text) & "# )"
+            ' The dates go in as parameters, whatever the machine's date format, and BETWEEN
+            ' includes both end dates.
+            m_adapt = m_adapt & "(SELECT orders.cid FROM orders where (orders.odate BETWEEN ? AND ? )"
             ' The parenthesis opens only when a box is checked. With no box checked, orders of
             ' every payment state are matched.
             If paidchk.Checked Or unpaidchk.Checked Or badchk.Checked Then m_adapt = m_adapt & " AND ("
@@ -67,6 +68,8 @@ Public Class billing
             m_adapt = m_adapt & " ))"
             m_DataAdapter = New System.Data.OleDb.OleDbDataAdapter( _
                 m_adapt, myCaller.connection_string)
+            m_DataAdapter.SelectCommand.Parameters.AddWithValue("?", CDate(date_from.Text))
+            m_DataAdapter.SelectCommand.Parameters.AddWithValue("?", CDate(date_to.Text))
             ' The table mapping names the filled table "cus"; the grid binds to the first table.
             m_DataAdapter.TableMappings.Add("Table", "cus")
             m_DataAdapter.Fill(m_DataSet)
@@ -181,8 +184,8 @@ Public Class billing
             temp_file = Application.StartupPath & "\invoice" & myCaller.property_get("current_invoice_number", 1) & ".html"
             save_it()
             open_explorer("invoice_print_template_preview")
-            ' The increment comes last. Each helper above catches its own errors, so this still
-            ' runs when an earlier step failed.
+            ' The increment comes last. open_file, fill_with_data and save_it pass their errors
+            ' on, so a failed invoice uses up no number.
             increment_invoice_number()
 
         Catch ex As Exception
@@ -197,6 +200,7 @@ Public Class billing
             objReader = Nothing
         Catch ex As Exception
             Console.WriteLine(ex.ToString)
+            Throw
         End Try
     End Function
     Function translate()
@@ -244,8 +248,8 @@ Public Class billing
                 If thisorderrow.Cells(0).Value > 0 Then
                     repchar = repchar & " " & dim_str
                     For col_cnt = 0 To thisorderrow.Cells.Count - 1
-                        ' Both date columns are printed in short date format.
-                        If thisorderrow.Cells(col_cnt).OwningColumn.Name = "odate" Or thisorderrow.Cells(col_cnt).OwningColumn.Name = "oddate" Then
+                        ' Both date columns are printed in short date format; an empty one prints empty.
+                        If (thisorderrow.Cells(col_cnt).OwningColumn.Name = "odate" Or thisorderrow.Cells(col_cnt).OwningColumn.Name = "oddate") And Not IsDBNull(thisorderrow.Cells(col_cnt).Value) Then
                             odate = myCaller.null_killer(thisorderrow.Cells(col_cnt).Value)
                             repchar = repchar.Replace("<!--" & thisorderrow.Cells(col_cnt).OwningColumn.Name & "-->", String.Format("{0:d}", odate))
                         ElseIf thisorderrow.Cells(col_cnt).OwningColumn.Name = "oid" Then
@@ -268,6 +272,7 @@ Public Class billing
             sourcecode = sourcecode.Replace("<!--system_date-->", Date.Now)
         Catch ex As Exception
             MsgBox("fill with data crashed" & ex.ToString)
+            Throw
         End Try
     End Function
     Function property_fill()
@@ -309,6 +314,7 @@ Public Class billing
             objWriter = Nothing
         Catch
             MsgBox("problem in saving")
+            Throw
         Finally
 
         End Try

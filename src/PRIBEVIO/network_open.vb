@@ -29,6 +29,7 @@ Public Class network_open
             ' The update only changes an existing db_location row. If there is none, nothing is
             ' saved and no error is raised.
             cn.Execute(updatestatement)
+            cn.Close()
         Catch ex As Exception
             MsgBox("An error occured in Net db set, db connection " + ex.ToString)
         Finally

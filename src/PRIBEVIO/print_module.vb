@@ -78,6 +78,8 @@ Module print_module
             open_explorer("main_invoice_preview")
         Catch ex As Exception
             Console.WriteLine(ex.ToString)
+            ' The caller advances the invoice number only when this returns.
+            Throw
 
         End Try
     End Function
@@ -97,6 +99,8 @@ Module print_module
             sourcecode_reader = Nothing
         Catch ex As Exception
             Console.WriteLine(ex.ToString)
+            ' Without its template nothing is printed, not the previous document.
+            Throw
         End Try
 
     End Function
