@@ -124,12 +124,11 @@ Friend Module Jet
         Return command
     End Function
 
-    ' Jet's dialect outside quoted text: DELETE * FROM, #m/d/yyyy# dates, = ANY (SELECT ...), true and false.
+    ' Jet's dialect outside quoted text: DELETE * FROM, = ANY (SELECT ...), true and false.
     Function Translate(ByVal sql As String) As String
         Dim parts As String() = quoted.Split(sql)
         For i As Integer = 0 To parts.Length - 1 Step 2
             parts(i) = Regex.Replace(parts(i), "DELETE\s+\*\s+FROM", "DELETE FROM", RegexOptions.IgnoreCase)
-            parts(i) = Regex.Replace(parts(i), "#([^#]+)#", Function(m) "'" & Stored(Date.Parse(m.Groups(1).Value, CultureInfo.InvariantCulture)) & "'")
             parts(i) = Regex.Replace(parts(i), "=\s*ANY\s*\(", "IN (", RegexOptions.IgnoreCase)
             parts(i) = Regex.Replace(parts(i), "\b(true|false)\b", Function(m) If(m.Value.ToLower() = "true", "'True'", "'False'"), RegexOptions.IgnoreCase)
         Next
