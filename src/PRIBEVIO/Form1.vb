@@ -1,3 +1,4 @@
+Imports System.ComponentModel
 Imports System.Data.OleDb
 Namespace PRIBEVIO
 Partial Public Class Form1
