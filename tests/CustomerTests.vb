@@ -120,7 +120,7 @@ Public Class CustomerTests
         Assert.Equal("Newer", Sql("SELECT oname FROM orders WHERE oid = 2"))
         Assert.Equal("2026-04-05 00:00:00", Sql("SELECT CAST(oddate AS TEXT) FROM orders WHERE oid = 2"))
 
-        form.menu_ordere_delete.PerformClick()
+        form.menu_order_delete.PerformClick()
         Assert.Equal(1L, Sql("SELECT COUNT(*) FROM orders"))
         Assert.Equal({"Old"}, form.orders_list.Items.Cast(Of ListViewItem).Select(Function(i) i.Text).ToArray())
         form.menu_customer_delete.PerformClick()

@@ -19,7 +19,7 @@ Public Class OrderTests
     <Fact>
     Public Sub Copy_saves_the_order_again_and_New_clears_it()
         Dim form As Form1 = WithCustomer()
-        form.order_dublicate.PerformClick()
+        form.order_duplicate.PerformClick()
         Assert.Equal(2L, Sql("SELECT COUNT(*) FROM orders WHERE cid = 1 AND oproduct = 'Lilies'"))
         Assert.Equal(2, form.orders_list.Items.Count)
 

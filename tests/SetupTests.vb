@@ -27,7 +27,7 @@ Public Class SetupTests
         Dim menus As New Dictionary(Of MenuItem, String) From {
             {form.menu_setup_language, "lang"}, {form.menu_setup_messages, "message"},
             {form.menu_setup_instructions, "instructions"}, {form.menu_setup_deliveries, "delivery"},
-            {form.tax_menu, "tax"}, {form.MenuItem2, "discounts"}}
+            {form.tax_menu, "tax"}, {form.menu_setup_discounts, "discounts"}}
         For Each menu As KeyValuePair(Of MenuItem, String) In menus
             Sql("INSERT INTO " & menu.Value & " VALUES (NULL, 'a', 'b')".Replace(", 'b'", If(menu.Value.StartsWith("m") Or menu.Value.StartsWith("i"), "", ", 'b'")))
             menu.Key.PerformClick()
@@ -67,16 +67,16 @@ Public Class SetupTests
         Sql("INSERT INTO cus (clast, cfirst) VALUES ('Far', 'Away')", "other.mdb")
         Dim form As Form1 = Start()
         form.menu_file_open.PerformClick()
-        Opened(Of network_open)().TextBox1.Text = IO.Path.Combine(Folder, "other.mdb")
-        Opened(Of network_open)().Button1.PerformClick()
+        Opened(Of network_open)().path_box.Text = IO.Path.Combine(Folder, "other.mdb")
+        Opened(Of network_open)().save_btn.PerformClick()
         form.Close()
         form = Start()
         form.find_customer.Text = "Far"
         Assert.Equal(1, form.customers_list.Items.Count)
 
         form.menu_file_open.PerformClick()
-        Opened(Of network_open)().TextBox1.Text = ""
-        Opened(Of network_open)().Button1.PerformClick()
+        Opened(Of network_open)().path_box.Text = ""
+        Opened(Of network_open)().save_btn.PerformClick()
         form.Close()
         form = Start()
         form.find_customer.Text = "Far"
@@ -124,7 +124,7 @@ Public Class SetupTests
         ManyCustomers()
         Dim form As Form1 = Start()
         form.find_customer.Text = "Doe"
-        form.MenuItem1.PerformClick()
+        form.menu_about_code.PerformClick()
         Opened(Of unlock_code)().code_box.Text = "1234"
         Opened(Of unlock_code)().save_btn.PerformClick()
         Assert.Equal("1234", Sql("SELECT property_value FROM property WHERE property_name = 'unlock_code'"))

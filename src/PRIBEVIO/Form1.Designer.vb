@@ -26,7 +26,7 @@ Partial Public Class Form1
         Me.order_new = New System.Windows.Forms.MenuItem
         Me.menu_order_save = New System.Windows.Forms.MenuItem
         Me.menu_order_update = New System.Windows.Forms.MenuItem
-        Me.menu_ordere_delete = New System.Windows.Forms.MenuItem
+        Me.menu_order_delete = New System.Windows.Forms.MenuItem
         Me.menu_print = New System.Windows.Forms.MenuItem
         Me.menu_print_work_order = New System.Windows.Forms.MenuItem
         Me.menu_print_invoice = New System.Windows.Forms.MenuItem
@@ -47,11 +47,11 @@ Partial Public Class Form1
         Me.menu_setup_templates = New System.Windows.Forms.MenuItem
         Me.menu_setup_deliveries = New System.Windows.Forms.MenuItem
         Me.tax_menu = New System.Windows.Forms.MenuItem
-        Me.MenuItem2 = New System.Windows.Forms.MenuItem
+        Me.menu_setup_discounts = New System.Windows.Forms.MenuItem
         Me.menu_about = New System.Windows.Forms.MenuItem
         Me.menu_about_software = New System.Windows.Forms.MenuItem
         Me.menu_about_company = New System.Windows.Forms.MenuItem
-        Me.MenuItem1 = New System.Windows.Forms.MenuItem
+        Me.menu_about_code = New System.Windows.Forms.MenuItem
         Me.new_customer_button = New System.Windows.Forms.Button
         Me.customer_save_button = New System.Windows.Forms.Button
         Me.order_new_button = New System.Windows.Forms.Button
@@ -133,7 +133,7 @@ Partial Public Class Form1
         Me.order_products_code = New System.Windows.Forms.TextBox
         Me.orders_message_code = New System.Windows.Forms.TextBox
         Me.order_code_instructions = New System.Windows.Forms.TextBox
-        Me.order_dublicate = New System.Windows.Forms.Button
+        Me.order_duplicate = New System.Windows.Forms.Button
         Me.order_print = New System.Windows.Forms.Button
         Me.product_lookup_btn = New System.Windows.Forms.Button
         Me.message_lookup_btn = New System.Windows.Forms.Button
@@ -262,7 +262,7 @@ Partial Public Class Form1
         'menu_order
         '
         Me.menu_order.Index = 2
-        Me.menu_order.MenuItems.AddRange(New System.Windows.Forms.MenuItem() {Me.order_new, Me.menu_order_save, Me.menu_order_update, Me.menu_ordere_delete})
+        Me.menu_order.MenuItems.AddRange(New System.Windows.Forms.MenuItem() {Me.order_new, Me.menu_order_save, Me.menu_order_update, Me.menu_order_delete})
         Me.menu_order.Text = "Order"
         '
         'order_new
@@ -283,10 +283,10 @@ Partial Public Class Form1
         Me.menu_order_update.Shortcut = System.Windows.Forms.Shortcut.CtrlU
         Me.menu_order_update.Text = "Update"
         '
-        'menu_ordere_delete
+        'menu_order_delete
         '
-        Me.menu_ordere_delete.Index = 3
-        Me.menu_ordere_delete.Text = "Delete"
+        Me.menu_order_delete.Index = 3
+        Me.menu_order_delete.Text = "Delete"
         '
         'menu_print
         '
@@ -339,7 +339,7 @@ Partial Public Class Form1
         'menu_setup
         '
         Me.menu_setup.Index = 5
-        Me.menu_setup.MenuItems.AddRange(New System.Windows.Forms.MenuItem() {Me.menu_setup_store, Me.menu_setup_database, Me.menu_setup_properties, Me.menu_setup_language, Me.menu_setup_products, Me.menu_setup_messages, Me.menu_setup_instructions, Me.menu_setup_templates, Me.menu_setup_deliveries, Me.tax_menu, Me.MenuItem2})
+        Me.menu_setup.MenuItems.AddRange(New System.Windows.Forms.MenuItem() {Me.menu_setup_store, Me.menu_setup_database, Me.menu_setup_properties, Me.menu_setup_language, Me.menu_setup_products, Me.menu_setup_messages, Me.menu_setup_instructions, Me.menu_setup_templates, Me.menu_setup_deliveries, Me.tax_menu, Me.menu_setup_discounts})
         Me.menu_setup.Text = "Setup"
         '
         'menu_setup_store
@@ -392,15 +392,15 @@ Partial Public Class Form1
         Me.tax_menu.Index = 9
         Me.tax_menu.Text = "Tax"
         '
-        'MenuItem2
+        'menu_setup_discounts
         '
-        Me.MenuItem2.Index = 10
-        Me.MenuItem2.Text = "Discounts"
+        Me.menu_setup_discounts.Index = 10
+        Me.menu_setup_discounts.Text = "Discounts"
         '
         'menu_about
         '
         Me.menu_about.Index = 6
-        Me.menu_about.MenuItems.AddRange(New System.Windows.Forms.MenuItem() {Me.menu_about_software, Me.menu_about_company, Me.MenuItem1})
+        Me.menu_about.MenuItems.AddRange(New System.Windows.Forms.MenuItem() {Me.menu_about_software, Me.menu_about_company, Me.menu_about_code})
         Me.menu_about.Text = "About"
         '
         'menu_about_software
@@ -413,10 +413,10 @@ Partial Public Class Form1
         Me.menu_about_company.Index = 1
         Me.menu_about_company.Text = "Company"
         '
-        'MenuItem1
+        'menu_about_code
         '
-        Me.MenuItem1.Index = 2
-        Me.MenuItem1.Text = "Enter Code"
+        Me.menu_about_code.Index = 2
+        Me.menu_about_code.Text = "Enter Code"
         '
         'new_customer_button
         '
@@ -1083,14 +1083,14 @@ Partial Public Class Form1
         Me.order_code_instructions.Size = New System.Drawing.Size(32, 20)
         Me.order_code_instructions.TabIndex = 47
         '
-        'order_dublicate
+        'order_duplicate
         '
-        Me.order_dublicate.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        Me.order_dublicate.Location = New System.Drawing.Point(224, 240)
-        Me.order_dublicate.Name = "order_dublicate"
-        Me.order_dublicate.Size = New System.Drawing.Size(72, 24)
-        Me.order_dublicate.TabIndex = 540
-        Me.order_dublicate.Text = "Copy"
+        Me.order_duplicate.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.order_duplicate.Location = New System.Drawing.Point(224, 240)
+        Me.order_duplicate.Name = "order_duplicate"
+        Me.order_duplicate.Size = New System.Drawing.Size(72, 24)
+        Me.order_duplicate.TabIndex = 540
+        Me.order_duplicate.Text = "Copy"
         '
         'order_print
         '
@@ -1162,7 +1162,7 @@ Partial Public Class Form1
         Me.Controls.Add(Me.message_lookup_btn)
         Me.Controls.Add(Me.product_lookup_btn)
         Me.Controls.Add(Me.order_print)
-        Me.Controls.Add(Me.order_dublicate)
+        Me.Controls.Add(Me.order_duplicate)
         Me.Controls.Add(Me.order_code_instructions)
         Me.Controls.Add(Me.orders_message_code)
         Me.Controls.Add(Me.order_products_code)

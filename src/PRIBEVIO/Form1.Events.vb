@@ -529,7 +529,7 @@ Partial Public Class Form1
         delete_customer()
     End Sub
 
-    Private Sub menu_ordere_delete_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles menu_ordere_delete.Click
+    Private Sub menu_order_delete_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles menu_order_delete.Click
         delete_order()
     End Sub
 
@@ -683,7 +683,7 @@ Partial Public Class Form1
         End Try
     End Sub
 
-    Private Sub order_dublicate_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles order_dublicate.Click
+    Private Sub order_duplicate_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles order_duplicate.Click
         ' The order on screen is saved again as a new order of the selected customer.
         save_order(selected_cid())
         build_orders(selected_cid())

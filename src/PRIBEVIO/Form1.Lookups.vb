@@ -161,7 +161,7 @@ Partial Public Class Form1
         End Try
     End Sub
 
-    Private Sub MenuItem1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem1.Click
+    Private Sub menu_about_code_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles menu_about_code.Click
         Try
             Dim unlock As New unlock_code()
             unlock.Show()
@@ -170,7 +170,7 @@ Partial Public Class Form1
         End Try
     End Sub
 
-    Private Sub MenuItem2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem2.Click
+    Private Sub menu_setup_discounts_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles menu_setup_discounts.Click
         Try
             Dim discount_table As New generic()
             discount_table.myCaller = Me

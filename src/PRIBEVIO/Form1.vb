@@ -136,11 +136,7 @@ Partial Public Class Form1
     Friend WithEvents order_products_code As System.Windows.Forms.TextBox
     Friend WithEvents orders_message_code As System.Windows.Forms.TextBox
     Friend WithEvents order_code_instructions As System.Windows.Forms.TextBox
-    ''' <summary>
-    ''' Handles clauses must use the field names exactly as spelled, so renaming this field or
-    ''' menu_ordere_delete also means updating every handler that refers to it.
-    ''' </summary>
-    Friend WithEvents order_dublicate As System.Windows.Forms.Button
+    Friend WithEvents order_duplicate As System.Windows.Forms.Button
     Friend WithEvents order_print As System.Windows.Forms.Button
     Friend WithEvents customer_first As System.Windows.Forms.TextBox
     Friend WithEvents customer_info As System.Windows.Forms.TextBox
@@ -165,7 +161,7 @@ Partial Public Class Form1
     Friend WithEvents order_new As System.Windows.Forms.MenuItem
     Friend WithEvents menu_order_save As System.Windows.Forms.MenuItem
     Friend WithEvents menu_order_update As System.Windows.Forms.MenuItem
-    Friend WithEvents menu_ordere_delete As System.Windows.Forms.MenuItem
+    Friend WithEvents menu_order_delete As System.Windows.Forms.MenuItem
     Friend WithEvents menu_print As System.Windows.Forms.MenuItem
     Friend WithEvents menu_print_work_order As System.Windows.Forms.MenuItem
     Friend WithEvents menu_print_invoice As System.Windows.Forms.MenuItem
@@ -188,14 +184,14 @@ Partial Public Class Form1
     Friend WithEvents menu_setup_templates As System.Windows.Forms.MenuItem
     Friend WithEvents menu_setup_deliveries As System.Windows.Forms.MenuItem
     Friend WithEvents menu_setup_store As System.Windows.Forms.MenuItem
-    Friend WithEvents MenuItem1 As System.Windows.Forms.MenuItem
+    Friend WithEvents menu_about_code As System.Windows.Forms.MenuItem
     Friend WithEvents tax_menu As System.Windows.Forms.MenuItem
     Friend WithEvents product_lookup_btn As System.Windows.Forms.Button
     Friend WithEvents message_lookup_btn As System.Windows.Forms.Button
     Friend WithEvents instruction_lookup_btn As System.Windows.Forms.Button
     Friend WithEvents Label2 As System.Windows.Forms.Label
     Friend WithEvents paste_above As System.Windows.Forms.Button
-    Friend WithEvents MenuItem2 As System.Windows.Forms.MenuItem
+    Friend WithEvents menu_setup_discounts As System.Windows.Forms.MenuItem
     ''' <summary>
     ''' Declared after the other price boxes (price, delivery amount, tax, total). Field order here
     ''' says nothing about where it appears on screen or in any calculation.

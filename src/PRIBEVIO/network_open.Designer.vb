@@ -22,9 +22,9 @@ Partial Class network_open
     Private Sub InitializeComponent()
         Me.Label1 = New System.Windows.Forms.Label
         Me.Label2 = New System.Windows.Forms.Label
-        Me.TextBox1 = New System.Windows.Forms.TextBox
-        Me.Button1 = New System.Windows.Forms.Button
-        Me.Button2 = New System.Windows.Forms.Button
+        Me.path_box = New System.Windows.Forms.TextBox
+        Me.save_btn = New System.Windows.Forms.Button
+        Me.close_btn = New System.Windows.Forms.Button
         Me.Label3 = New System.Windows.Forms.Label
         Me.SuspendLayout()
         '
@@ -48,30 +48,30 @@ Partial Class network_open
         Me.Label2.Text = "Path to the database for example: h:\program_files\flower_shop_software\database1." & _
             "mdb"
         '
-        'TextBox1
+        'path_box
         '
-        Me.TextBox1.Location = New System.Drawing.Point(12, 120)
-        Me.TextBox1.Name = "TextBox1"
-        Me.TextBox1.Size = New System.Drawing.Size(476, 20)
-        Me.TextBox1.TabIndex = 2
+        Me.path_box.Location = New System.Drawing.Point(12, 120)
+        Me.path_box.Name = "path_box"
+        Me.path_box.Size = New System.Drawing.Size(476, 20)
+        Me.path_box.TabIndex = 2
         '
-        'Button1
+        'save_btn
         '
-        Me.Button1.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        Me.Button1.Location = New System.Drawing.Point(13, 146)
-        Me.Button1.Name = "Button1"
-        Me.Button1.Size = New System.Drawing.Size(93, 23)
-        Me.Button1.TabIndex = 3
-        Me.Button1.Text = "Save"
+        Me.save_btn.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.save_btn.Location = New System.Drawing.Point(13, 146)
+        Me.save_btn.Name = "save_btn"
+        Me.save_btn.Size = New System.Drawing.Size(93, 23)
+        Me.save_btn.TabIndex = 3
+        Me.save_btn.Text = "Save"
         '
-        'Button2
+        'close_btn
         '
-        Me.Button2.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        Me.Button2.Location = New System.Drawing.Point(396, 146)
-        Me.Button2.Name = "Button2"
-        Me.Button2.Size = New System.Drawing.Size(92, 23)
-        Me.Button2.TabIndex = 4
-        Me.Button2.Text = "Close"
+        Me.close_btn.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.close_btn.Location = New System.Drawing.Point(396, 146)
+        Me.close_btn.Name = "close_btn"
+        Me.close_btn.Size = New System.Drawing.Size(92, 23)
+        Me.close_btn.TabIndex = 4
+        Me.close_btn.Text = "Close"
         '
         'Label3
         '
@@ -88,9 +88,9 @@ Partial Class network_open
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
         Me.ClientSize = New System.Drawing.Size(500, 175)
         Me.Controls.Add(Me.Label3)
-        Me.Controls.Add(Me.Button2)
-        Me.Controls.Add(Me.Button1)
-        Me.Controls.Add(Me.TextBox1)
+        Me.Controls.Add(Me.close_btn)
+        Me.Controls.Add(Me.save_btn)
+        Me.Controls.Add(Me.path_box)
         Me.Controls.Add(Me.Label2)
         Me.Controls.Add(Me.Label1)
         Me.Name = "network_open"
@@ -101,9 +101,9 @@ Partial Class network_open
     End Sub
     Friend WithEvents Label1 As System.Windows.Forms.Label
     Friend WithEvents Label2 As System.Windows.Forms.Label
-    Friend WithEvents TextBox1 As System.Windows.Forms.TextBox
-    Friend WithEvents Button1 As System.Windows.Forms.Button
-    Friend WithEvents Button2 As System.Windows.Forms.Button
+    Friend WithEvents path_box As System.Windows.Forms.TextBox
+    Friend WithEvents save_btn As System.Windows.Forms.Button
+    Friend WithEvents close_btn As System.Windows.Forms.Button
     Friend WithEvents Label3 As System.Windows.Forms.Label
 End Class
 End Namespace

@@ -1,7 +1,7 @@
 Namespace PRIBEVIO
 Public Class network_open
 
-    Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
+    Private Sub save_btn_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles save_btn.Click
         '' save database path in the properties table
         Dim path As String
         Try
@@ -15,10 +15,10 @@ Public Class network_open
             '' Open the connection to the data source
             cn.Open()
             '' make the update statement
-            path = TextBox1.Text
+            path = path_box.Text
 
             Dim updatestatement As String
-            If TextBox1.Text = "" Then
+            If path_box.Text = "" Then
                 '' if the field is blank then we set the path back to nothing
                 updatestatement = "Update property SET property_value = null WHERE property_name= 'db_location'"
             Else
@@ -36,7 +36,7 @@ Public Class network_open
         End Try
     End Sub
 
-    Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button2.Click
+    Private Sub close_btn_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles close_btn.Click
         Me.Close()
     End Sub
 End Class
