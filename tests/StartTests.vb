@@ -11,7 +11,7 @@ Public Class StartTests
         Assert.Empty(Messages)
         Assert.Equal("Clientes", form.lbl_customers.Text)
         Assert.Equal("{0:0.00}", form.property_get("currency_format", 1))
-        Assert.Equal(3, form.kick)
+        Assert.Equal(3, form.automatic_search_on)
 
         form.find_customer.Text = "Rose Ann"
         form.new_customer_button.PerformClick()

@@ -49,12 +49,12 @@ Partial Public Class Form1
     ''' </summary>
     Function selected_cid()
         Try
-            Dim temp1 As ListViewItem
+            Dim item As ListViewItem
             Dim selected_customer As Integer
 
             If customers_list.Items.Count > 0 Then
-                For Each temp1 In customers_list.SelectedItems
-                    selected_customer = Trim(temp1.SubItems(2).Text)
+                For Each item In customers_list.SelectedItems
+                    selected_customer = Trim(item.SubItems(2).Text)
                 Next
             End If
             selected_cid = selected_customer
@@ -72,12 +72,12 @@ Partial Public Class Form1
     Function selected_oid()
         Try
 
-            Dim temp1 As ListViewItem
+            Dim item As ListViewItem
             Dim selected_order As Integer
 
             If orders_list.Items.Count > 0 Then
-                For Each temp1 In orders_list.SelectedItems
-                    selected_order = Trim(temp1.SubItems(2).Text)
+                For Each item In orders_list.SelectedItems
+                    selected_order = Trim(item.SubItems(2).Text)
                 Next
             End If
             selected_oid = selected_order
@@ -285,7 +285,7 @@ Partial Public Class Form1
         Try
 
             Dim searchstring As String
-            Dim findit As String()
+            Dim sections As String()
 
             ' The search text must be read before clear_customer_search empties find_customer.
             ' Clearing it also raises find_customer_TextChanged, which clears the lists and panes
@@ -302,9 +302,9 @@ Partial Public Class Form1
                     ' first name, and further words are dropped. "Smith John" gives last "Smith"
                     ' and first "John". "Smith  John" (two spaces) gives an empty first name.
                     If Trim(searchstring.IndexOf(" ")) <> -1 Then
-                        findit = searchstring.Split(" ")
-                        customer_last.Text = findit(0)
-                        customer_first.Text = findit(1)
+                        sections = searchstring.Split(" ")
+                        customer_last.Text = sections(0)
+                        customer_first.Text = sections(1)
                     Else
                         customer_last.Text = Trim(searchstring)
                     End If
@@ -317,15 +317,15 @@ Partial Public Class Form1
     End Function
 
     Private Sub customers_list_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles customers_list.SelectedIndexChanged
-        Dim temp1 As ListViewItem
+        Dim item As ListViewItem
         Try
             clear_order_search()
             clear_order()
             clear_customer()
-            For Each temp1 In customers_list.SelectedItems
+            For Each item In customers_list.SelectedItems
                 ' Column 2 holds the customer id used to load details and that customer's orders.
-                load_customer_verify(Trim(temp1.SubItems(2).Text))
-                build_orders(Trim(temp1.SubItems(2).Text))
+                load_customer_verify(Trim(item.SubItems(2).Text))
+                build_orders(Trim(item.SubItems(2).Text))
             Next
         Catch ex As Exception
             MsgBox(ex.ToString)
@@ -342,10 +342,10 @@ Partial Public Class Form1
     End Function
 
     Private Sub orders_list_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles orders_list.SelectedIndexChanged
-        Dim temp1 As ListViewItem
+        Dim item As ListViewItem
         Try
-            For Each temp1 In orders_list.SelectedItems
-                load_order_verify(Trim(temp1.SubItems(2).Text))
+            For Each item In orders_list.SelectedItems
+                load_order_verify(Trim(item.SubItems(2).Text))
             Next
         Catch ex As Exception
             MsgBox(ex.ToString)
@@ -379,14 +379,14 @@ Partial Public Class Form1
             End If
 
 
-            ' kick is the minimum length before a search runs. cnt1 keeps the count from before
-            ' the reload, so the customer and order panes are cleared only when a non-empty result
-            ' drops to zero.
-            If find_customer.Text.Length >= kick Then
-                Dim cnt1 As Double = customers_list.Items.Count
+            ' automatic_search_on is the minimum length before a search runs. previous_count keeps the
+            ' count from before the reload, so the customer and order panes are cleared only when a
+            ' non-empty result drops to zero.
+            If find_customer.Text.Length >= automatic_search_on Then
+                Dim previous_count As Integer = customers_list.Items.Count
                 load_customers_maker(Trim(find_customer.Text))
                 If customers_list.Items.Count = 0 Then
-                    If cnt1 > 0 Then
+                    If previous_count > 0 Then
                         clear_customer()
                         clear_order()
                         orders_list.Clear()

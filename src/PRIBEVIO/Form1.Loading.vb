@@ -18,15 +18,15 @@ Partial Public Class Form1
             ' Language loading needs the language and language_symbols properties, so it has to
             ' follow property_populate.
             language_initialization()
-            kick = property_get("automatic_search_on", 1)
+            automatic_search_on = property_get("automatic_search_on", 1)
             checkit("1")
         Catch ex As Exception
             ' Any failure while opening or loading offers the network path form so the database
             ' location can be corrected.
             MsgBox("An error occured in Form1_Load, db connection opening make sure that the database path is set the right way" + ex.ToString)
             Try
-                Dim netwok_open_a_new_form As New network_open
-                netwok_open_a_new_form.Show()
+                Dim network_open_form As New network_open
+                network_open_form.Show()
             Catch ex2 As Exception
                 MsgBox("Error in trying to display an a network path setting")
             End Try

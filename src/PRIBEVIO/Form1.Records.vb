@@ -7,45 +7,45 @@ Partial Public Class Form1
 
     Public Function load_order(ByVal order_id As String) As String
         Try
-            Dim cmdo_id As String = "SELECT * FROM orders WHERE oid = ?"
-            Dim jCommand_od As New OleDb.OleDbCommand(cmdo_id, db_connection)
+            Dim sql As String = "SELECT * FROM orders WHERE oid = ?"
+            Dim command As New OleDb.OleDbCommand(sql, db_connection)
             ' OleDb parameters are positional, so the "?" name is not used for matching. CInt
             ' throws on non-numeric text, which ends in the outer catch's message box.
-            jCommand_od.Parameters.AddWithValue("?", CInt(order_id))
-            Dim jReader_od As OleDb.OleDbDataReader = jCommand_od.ExecuteReader()
+            command.Parameters.AddWithValue("?", CInt(order_id))
+            Dim read As OleDb.OleDbDataReader = command.ExecuteReader()
 
             ' With no matching row the loop body never runs, and the fields keep what they showed
             ' before.
-            While jReader_od.Read
-                order_name.Text = null_killer(jReader_od.Item("oname"))
-                order_company.Text = null_killer(jReader_od.Item("ocompany"))
+            While read.Read
+                order_name.Text = null_killer(read.Item("oname"))
+                order_company.Text = null_killer(read.Item("ocompany"))
                 ' An order without a date shows the current date, as an empty picker does.
-                order_delivery_date.Value = If(IsDBNull(jReader_od.Item("oddate")), Now, jReader_od.Item("oddate"))
-                order_order_date.Value = If(IsDBNull(jReader_od.Item("odate")), Now, jReader_od.Item("odate"))
-                order_address.Text = null_killer(jReader_od.Item("oaddress"))
-                order_city.Text = null_killer(jReader_od.Item("ocity"))
-                order_state.Text = null_killer(jReader_od.Item("ostate"))
-                order_zip.Text = null_killer(jReader_od.Item("ozip"))
-                order_phone_1.Text = null_killer(jReader_od.Item("ophone"))
-                order_phone_2.Text = null_killer(jReader_od.Item("ophone2"))
-                order_phone_3.Text = null_killer(jReader_od.Item("ophone3"))
-                order_product.Text = null_killer(jReader_od.Item("oproduct"))
-                order_price.Text = null_killer(jReader_od.Item("oprice"))
-                order_delivery_amount.Text = null_killer(jReader_od.Item("odelivery"))
-                order_tax.Text = null_killer(jReader_od.Item("otax"))
-                order_total.Text = null_killer(jReader_od.Item("ototal"))
-                order_message.Text = null_killer(jReader_od.Item("omessage"))
-                order_instructions.Text = null_killer(jReader_od.Item("oinstructions"))
+                order_delivery_date.Value = If(IsDBNull(read.Item("oddate")), Now, read.Item("oddate"))
+                order_order_date.Value = If(IsDBNull(read.Item("odate")), Now, read.Item("odate"))
+                order_address.Text = null_killer(read.Item("oaddress"))
+                order_city.Text = null_killer(read.Item("ocity"))
+                order_state.Text = null_killer(read.Item("ostate"))
+                order_zip.Text = null_killer(read.Item("ozip"))
+                order_phone_1.Text = null_killer(read.Item("ophone"))
+                order_phone_2.Text = null_killer(read.Item("ophone2"))
+                order_phone_3.Text = null_killer(read.Item("ophone3"))
+                order_product.Text = null_killer(read.Item("oproduct"))
+                order_price.Text = null_killer(read.Item("oprice"))
+                order_delivery_amount.Text = null_killer(read.Item("odelivery"))
+                order_tax.Text = null_killer(read.Item("otax"))
+                order_total.Text = null_killer(read.Item("ototal"))
+                order_message.Text = null_killer(read.Item("omessage"))
+                order_instructions.Text = null_killer(read.Item("oinstructions"))
                 ' If opickup fails to convert, opaid is skipped too, and both boxes keep their
                 ' earlier state.
                 Try
-                    order_pickup.Checked = CBool(null_killer(jReader_od.Item("opickup")))
-                    order_paid.Checked = CBool(null_killer(jReader_od.Item("opaid")))
+                    order_pickup.Checked = CBool(null_killer(read.Item("opickup")))
+                    order_paid.Checked = CBool(null_killer(read.Item("opaid")))
                 Catch
                 End Try
 
             End While
-            jReader_od.Close()
+            read.Close()
 
         Catch ex As Exception
             MsgBox("load_order " & ex.ToString)

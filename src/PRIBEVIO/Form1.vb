@@ -21,10 +21,7 @@ Partial Public Class Form1
     ''' </summary>
     Public current_cid As String = ""
     Public current_oid As String = ""
-    ''' <summary>
-    ''' Public and initialised to 1, so it holds 1 until some other code changes it.
-    ''' </summary>
-    Public kick As Integer = 1
+    Public automatic_search_on As Integer = 1
     ''' <summary>
     ''' VB array bounds are upper indices, so this holds 501 rows by 3 columns (0..500, 0..2), or
     ''' 1503 entries. The elements start as Nothing, not as empty strings.

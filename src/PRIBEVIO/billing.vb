@@ -36,38 +36,38 @@ Public Class billing
         End Try
     End Sub
     Function loadcustomers()
-        Dim m_adapt As String
+        Dim sql As String
         Try
             ' Mono's grid does not follow rows refilled into the table that it shows, so the
             ' table is refilled unbound.
             info_grid.DataSource = Nothing
             m_DataSet.Clear()
-            m_adapt = "select cus.* from cus where (cus.cid = ANY "
+            sql = "select cus.* from cus where (cus.cid = ANY "
             ' The dates go in as parameters, whatever the machine's date format, and BETWEEN
             ' includes both end dates.
-            m_adapt = m_adapt & "(SELECT orders.cid FROM orders where (orders.odate BETWEEN ? AND ? )"
+            sql = sql & "(SELECT orders.cid FROM orders where (orders.odate BETWEEN ? AND ? )"
             ' The parenthesis opens only when a box is checked. With no box checked, orders of
             ' every payment state are matched.
-            If paidchk.Checked Or unpaidchk.Checked Or badchk.Checked Then m_adapt = m_adapt & " AND ("
+            If paidchk.Checked Or unpaidchk.Checked Or badchk.Checked Then sql = sql & " AND ("
             ' Payment state is stored as text and compared against 'True', 'False' or 'Bad'.
-            If paidchk.Checked Then m_adapt = m_adapt & " (orders.opaid LIKE 'True') "
+            If paidchk.Checked Then sql = sql & " (orders.opaid LIKE 'True') "
             If unpaidchk.Checked Then
-                If paidchk.Checked Then m_adapt = m_adapt & " OR "
-                m_adapt = m_adapt & " (orders.opaid LIKE 'False') "
+                If paidchk.Checked Then sql = sql & " OR "
+                sql = sql & " (orders.opaid LIKE 'False') "
             End If
             If badchk.Checked Then
                 If unpaidchk.Checked Or paidchk.Checked Then
-                    m_adapt = m_adapt & " OR "
+                    sql = sql & " OR "
                 End If
-                m_adapt = m_adapt & " (orders.opaid LIKE 'Bad') "
+                sql = sql & " (orders.opaid LIKE 'Bad') "
             End If
 
             ' This closes the group opened above under the same condition.
-            If paidchk.Checked Or unpaidchk.Checked Or badchk.Checked Then m_adapt = m_adapt & " )"
+            If paidchk.Checked Or unpaidchk.Checked Or badchk.Checked Then sql = sql & " )"
             ' This closes the ANY subquery and the outer WHERE.
-            m_adapt = m_adapt & " ))"
+            sql = sql & " ))"
             m_DataAdapter = New System.Data.OleDb.OleDbDataAdapter( _
-                m_adapt, myCaller.connection_string)
+                sql, myCaller.connection_string)
             m_DataAdapter.SelectCommand.Parameters.AddWithValue("?", CDate(date_from.Text))
             m_DataAdapter.SelectCommand.Parameters.AddWithValue("?", CDate(date_to.Text))
             ' The table mapping names the filled table "cus"; the grid binds to the first table.
@@ -231,14 +231,14 @@ Public Class billing
             Next
             'select invoice info
 
-            Dim dim_str As String
+            Dim row_template As String
             ' The offset 17 is the length of "<!--list_start-->", so the slice is the text
             ' strictly between the two markers. Example: start marker at 100 and end marker at 150
             ' gives Substring(117, 33). If either marker is missing, IndexOf returns -1 and
             ' Substring throws, so the error message shows and the order list is never built.
-            dim_str = sourcecode.Substring(sourcecode.IndexOf("<!--list_start-->") + 17, sourcecode.IndexOf("<!--list_end-->") - sourcecode.IndexOf("<!--list_start-->") - 17)
-            Dim repchar As String
-            repchar = " "
+            row_template = sourcecode.Substring(sourcecode.IndexOf("<!--list_start-->") + 17, sourcecode.IndexOf("<!--list_end-->") - sourcecode.IndexOf("<!--list_start-->") - 17)
+            Dim order_rows As String
+            order_rows = " "
             Dim odate As DateTime
             col_cnt = 0
             Dim thisorderrow As DataGridViewRow
@@ -246,20 +246,20 @@ Public Class billing
                 ' Only order rows whose first cell holds a value above zero are listed.
                 ' paid_all_orders uses the same test.
                 If thisorderrow.Cells(0).Value > 0 Then
-                    repchar = repchar & " " & dim_str
+                    order_rows = order_rows & " " & row_template
                     For col_cnt = 0 To thisorderrow.Cells.Count - 1
                         ' Both date columns are printed in short date format; an empty one prints empty.
                         If (thisorderrow.Cells(col_cnt).OwningColumn.Name = "odate" Or thisorderrow.Cells(col_cnt).OwningColumn.Name = "oddate") And Not IsDBNull(thisorderrow.Cells(col_cnt).Value) Then
                             odate = myCaller.null_killer(thisorderrow.Cells(col_cnt).Value)
-                            repchar = repchar.Replace("<!--" & thisorderrow.Cells(col_cnt).OwningColumn.Name & "-->", String.Format("{0:d}", odate))
+                            order_rows = order_rows.Replace("<!--" & thisorderrow.Cells(col_cnt).OwningColumn.Name & "-->", String.Format("{0:d}", odate))
                         ElseIf thisorderrow.Cells(col_cnt).OwningColumn.Name = "oid" Then
-                            repchar = repchar.Replace("<!--" & thisorderrow.Cells(col_cnt).OwningColumn.Name & "-->", myCaller.null_killer(thisorderrow.Cells(col_cnt).Value))
+                            order_rows = order_rows.Replace("<!--" & thisorderrow.Cells(col_cnt).OwningColumn.Name & "-->", myCaller.null_killer(thisorderrow.Cells(col_cnt).Value))
                             ' Each listed order is stamped with the current invoice number. It
                             ' must run before increment_invoice_number so the stored number
                             ' matches the printed one.
                             record_invoice_number(myCaller.null_killer(thisorderrow.Cells(col_cnt).Value))
                         Else
-                            repchar = repchar.Replace("<!--" & thisorderrow.Cells(col_cnt).OwningColumn.Name & "-->", myCaller.null_killer(thisorderrow.Cells(col_cnt).Value))
+                            order_rows = order_rows.Replace("<!--" & thisorderrow.Cells(col_cnt).OwningColumn.Name & "-->", myCaller.null_killer(thisorderrow.Cells(col_cnt).Value))
                         End If
                     Next
                 End If
@@ -267,7 +267,7 @@ Public Class billing
             Next
             sourcecode = sourcecode.Replace("<!--order_total-->", total_orders.Text)
             ' The accumulated order rows are inserted where the end marker stood.
-            sourcecode = sourcecode.Replace("<!--list_end-->", repchar)
+            sourcecode = sourcecode.Replace("<!--list_end-->", order_rows)
             sourcecode = sourcecode.Replace("<!--pay_by_date-->", pay_by.Text)
             sourcecode = sourcecode.Replace("<!--system_date-->", Date.Now)
         Catch ex As Exception
