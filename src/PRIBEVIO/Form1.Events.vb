@@ -301,7 +301,7 @@ Partial Public Class Form1
                     ' Splits on single spaces: the first word goes to last name and the second to
                     ' first name, and further words are dropped. "Smith John" gives last "Smith"
                     ' and first "John". "Smith  John" (two spaces) gives an empty first name.
-                    If Trim(searchstring.IndexOf(" ")) <> -1 Then
+                    If searchstring.IndexOf(" ") <> -1 Then
                         sections = searchstring.Split(" ")
                         customer_last.Text = sections(0)
                         customer_first.Text = sections(1)
@@ -437,7 +437,7 @@ Partial Public Class Form1
             End If
 
             If phone_number.Length = phone_digits Or phone_number.Length > phone_digits Then
-                formatted_number = phone_number.ToString.Format( _
+                formatted_number = String.Format( _
                         property_get("phone_format_string", 1), _
                         phone_number.Substring(property_get("phone_format_0", 1), property_get("phone_format_0", 2)), _
                         phone_number.Substring(property_get("phone_format_1", 1), property_get("phone_format_1", 2)), _
@@ -446,9 +446,7 @@ Partial Public Class Form1
                 ' phone_digits 10, an 11-character entry formats its first 10 and passes the last
                 ' character as the second argument.
                 If phone_number.Length > phone_digits Then
-                    ' ToString.Format resolves to the shared String.Format, so the form's own
-                    ' ToString text is not used.
-                    phone_number = ToString.Format(property_get("phone_format2_string", 1), _
+                    phone_number = String.Format(property_get("phone_format2_string", 1), _
                         formatted_number, _
                         phone_number.Substring(phone_digits, phone_number.Length - phone_digits))
 

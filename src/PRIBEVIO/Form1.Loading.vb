@@ -69,7 +69,7 @@ Partial Public Class Form1
             ' With several db_location rows the last one read is used.
             While read.Read()
                 db_location = null_killer(read.Item("property_value"))
-                If Trim(db_location = "") Then
+                If db_location = "" Then
                     read.Close()
                     path_connection.Close()
                     Return original_string
@@ -229,7 +229,7 @@ Partial Public Class Form1
             Dim sql As String
             If Trim(customer_name) = "" Then
                 sql = "SELECT clast, cfirst, cid FROM cus ORDER BY clast, cfirst"
-            ElseIf Trim(customer_name.IndexOf(" ")) <> -1 Then
+            ElseIf customer_name.IndexOf(" ") <> -1 Then
                 Dim sections() As String = customer_name.Split(" ")
                 ' Single quotes are doubled so names like O'Neil stay inside the SQL string
                 ' literal.
@@ -248,7 +248,6 @@ Partial Public Class Form1
     Public Function load_customer_list(ByVal select_query As String)
         Try
             Dim command As New OleDbCommand(select_query, db_connection)
-            Dim column As Short
             Dim clast As New ColumnHeader
             Dim cfirst As New ColumnHeader
             Dim cid As New ColumnHeader
@@ -306,7 +305,6 @@ Partial Public Class Form1
     Public Function load_orders_list(ByVal select_query As String)
         Try
             Dim command As New OleDbCommand(select_query, db_connection)
-            Dim column As Short
             Dim od As String = ""
             Dim oname As New ColumnHeader
             Dim oddate As New ColumnHeader

@@ -45,19 +45,19 @@ Partial Public Class Form1
                 ' (1 - 0.25) = 30. "0.25" does not start with a point, so it goes down the
                 ' discount name path instead.
                 If order_discount.Text.IndexOf(".") = 0 Then
-                    order_price.Text = CType(Convert.ToDouble(order_price.Text) * (1 - Convert.ToDouble(order_discount.Text)), String)
+                    order_price.Text = Convert.ToDouble(order_price.Text) * (1 - Convert.ToDouble(order_discount.Text))
                     order_discount.Text = ""
                 Else
                     ' Any other text is taken as a discount name. Quotes are doubled for the SQL
                     ' literal, and LIKE lets % and _ in the name act as wildcards.
-                    discount_value = CType(Me.get_value("discounts", "dname LIKE '" & Replace(Trim(order_discount.Text), "'", "''") & "'", "ddiscount"), String)
+                    discount_value = Me.get_value("discounts", "dname LIKE '" & Replace(Trim(order_discount.Text), "'", "''") & "'", "ddiscount")
                     If Trim(discount_value) <> "" Then
                         If discount_value.IndexOf(".") = 0 Then 'contains a decimal point at index zero = % modifier
-                            order_price.Text = CType(Convert.ToDouble(order_price.Text) * (1 - Convert.ToDouble(discount_value)), String)
+                            order_price.Text = Convert.ToDouble(order_price.Text) * (1 - Convert.ToDouble(discount_value))
                         Else
                             ' A stored value without a leading point is a fixed amount: price 40
                             ' and "5" give 35.
-                            order_price.Text = CType(Convert.ToDouble(order_price.Text) - Convert.ToDouble(discount_value), String)
+                            order_price.Text = Convert.ToDouble(order_price.Text) - Convert.ToDouble(discount_value)
                         End If
                         order_discount.Text = ""
                     Else
@@ -65,7 +65,7 @@ Partial Public Class Form1
                         ' amount once, so "5" takes 5 off. Text that is neither a name nor a number
                         ' throws into the empty Catch, which skips calculate_tax and leaves the
                         ' price unchanged.
-                        order_price.Text = CType(Convert.ToDouble(order_price.Text) - Convert.ToDouble(order_discount.Text), String)
+                        order_price.Text = Convert.ToDouble(order_price.Text) - Convert.ToDouble(order_discount.Text)
                         order_discount.Text = ""
                     End If
                 End If
@@ -80,20 +80,20 @@ Partial Public Class Form1
             ' This runs on every keystroke, so partial codes are looked up too. Name and price
             ' come from two separate queries on the same pid, and a failure in either is
             ' swallowed.
-            order_product.Text = CType(Me.get_value("products", "pid LIKE '" & Replace(Trim(order_products_code.Text), "'", "''") & "'", "pproduct"), String)
-            order_price.Text = CType(Me.get_value("products", "pid LIKE '" & Replace(Trim(order_products_code.Text), "'", "''") & "'", "pprice"), String)
+            order_product.Text = Me.get_value("products", "pid LIKE '" & Replace(Trim(order_products_code.Text), "'", "''") & "'", "pproduct")
+            order_price.Text = Me.get_value("products", "pid LIKE '" & Replace(Trim(order_products_code.Text), "'", "''") & "'", "pprice")
         Catch
         End Try
     End Sub
     Private Sub orders_message_code_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles orders_message_code.TextChanged
         Try
-            order_message.Text = CType(Me.get_value("message", "mid LIKE '" & Replace(Trim(orders_message_code.Text), "'", "''") & "'", "messagebody"), String)
+            order_message.Text = Me.get_value("message", "mid LIKE '" & Replace(Trim(orders_message_code.Text), "'", "''") & "'", "messagebody")
         Catch
         End Try
     End Sub
     Private Sub order_code_instructions_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles order_code_instructions.TextChanged
         Try
-            order_instructions.Text = CType(Me.get_value("instructions", "iid LIKE '" & Replace(Trim(order_code_instructions.Text), "'", "''") & "'", "instruction"), String)
+            order_instructions.Text = Me.get_value("instructions", "iid LIKE '" & Replace(Trim(order_code_instructions.Text), "'", "''") & "'", "instruction")
         Catch
         End Try
     End Sub

@@ -62,7 +62,6 @@ Partial Public Class Form1
         Try
             Dim customer_id As Integer
             Dim db_tmp As ADODB.Recordset
-            Dim cmd_tmp As ADODB.Command
             If Trim(customer_last.Text) = "" Or Trim(customer_first.Text) = "" Then
                 MsgBox("Customer is not saved because either the last name or first name are empty")
                 Return 0
@@ -83,7 +82,6 @@ Partial Public Class Form1
 
             'init
             db_tmp = New ADODB.Recordset
-            cmd_tmp = New ADODB.Command
             customer_id = 0
             db_tmp.Open("cus", ado_connection, CursorTypeEnum.adOpenDynamic, LockTypeEnum.adLockOptimistic)
             'add a new record
@@ -121,7 +119,6 @@ Partial Public Class Form1
             customer_id = db_tmp.Fields("cid").Value
             'close
             db_tmp.Close()
-            cmd_tmp = Nothing
             status_bar.Text = "|Customer saved|" & status_bar.Text
             Return customer_id
         Catch ex As Exception
@@ -137,7 +134,6 @@ Partial Public Class Form1
         Try
             Dim order_id As Integer
             Dim db_tmp As ADODB.Recordset
-            Dim cmd_tmp As ADODB.Command
             'test fields for empty values
             If Trim(order_name.Text) = "" Or cid <= 0 Then
                 status_bar.Text = "|Order is empty Not saved|" & status_bar.Text
@@ -145,7 +141,6 @@ Partial Public Class Form1
             End If
             'init
             db_tmp = New ADODB.Recordset
-            cmd_tmp = New ADODB.Command
             db_tmp.Open("orders", ado_connection, CursorTypeEnum.adOpenDynamic, LockTypeEnum.adLockOptimistic)
 
             'add a new record
@@ -180,7 +175,6 @@ Partial Public Class Form1
             'end datebase work
             'close
             db_tmp.Close()
-            cmd_tmp = Nothing
             status_bar.Text = "|Order saved|" & status_bar.Text
             Return order_id
         Catch ex As Exception
@@ -214,7 +208,6 @@ Partial Public Class Form1
         Try
             Dim customer_id As Integer = 0
             Dim db_tmp As ADODB.Recordset
-            Dim cmd_tmp As ADODB.Command
             If Trim(customer_last.Text) = "" Or Trim(customer_first.Text) = "" Then
                 MsgBox("Customer is not saved because either the last name or first name are empty")
                 Return 0
@@ -239,7 +232,6 @@ Partial Public Class Form1
 
             'init
             db_tmp = New ADODB.Recordset
-            cmd_tmp = New ADODB.Command
             db_tmp.Open("cus", ado_connection, CursorTypeEnum.adOpenDynamic, LockTypeEnum.adLockOptimistic)
             ' Find searches from the first row; if no cid matches, the recordset sits at EOF and
             ' the first field assignment throws, landing in the catch with a return of 0.
@@ -275,7 +267,6 @@ Partial Public Class Form1
             db_tmp.Requery()
             'close
             db_tmp.Close()
-            cmd_tmp = Nothing
             status_bar.Text = "|Customer updated|" & status_bar.Text
             ' 1 means the row was found and written; 0 means refused or failed.
             Return 1
@@ -289,7 +280,6 @@ Partial Public Class Form1
         Try
             Dim order_id As Integer = 0
             Dim db_tmp As ADODB.Recordset
-            Dim cmd_tmp As ADODB.Command
             'test fields for empty values
             If Trim(order_name.Text) = "" Then
                 MsgBox("Order is not saved because either the last name or first name are empty")
@@ -311,7 +301,6 @@ Partial Public Class Form1
 
             'init
             db_tmp = New ADODB.Recordset
-            cmd_tmp = New ADODB.Command
             db_tmp.Open("orders", ado_connection, CursorTypeEnum.adOpenDynamic, LockTypeEnum.adLockOptimistic)
             ' Same Find rule as update_customer: an oid missing from the table raises an error on
             ' the first field write.
@@ -343,7 +332,6 @@ Partial Public Class Form1
             'end datebase work
             'close
             db_tmp.Close()
-            cmd_tmp = Nothing
             status_bar.Text = "|Order updated|" & status_bar.Text
             Return 1
         Catch ex As Exception

@@ -27,7 +27,6 @@ Public Class message_lookup
     End Sub
     Private Sub select_button_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles select_button.Click
         Try
-            Dim discount As Double = 0
             Dim message As String = " "
             ' The bodies of all selected rows are joined with spaces after a leading space, so
             ' rows "A" and "B" give " A B ".
