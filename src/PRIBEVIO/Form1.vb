@@ -3,40 +3,17 @@ Imports System.Data.OleDb
 Namespace PRIBEVIO
 Partial Public Class Form1
     Inherits System.Windows.Forms.Form
-    ''' <summary>
-    ''' Declared without a value, so it stays Nothing until assigned; any code that opens a
-    ''' connection with it must run after that assignment.
-    ''' </summary>
     Public connection_string As String
-    ''' <summary>
-    ''' Both connection objects are created with the form, but neither is opened or given a
-    ''' connection string here. The ADO.NET and ADODB connections are separate and do not share
-    ''' state.
-    ''' </summary>
     Public db_connection As New OleDbConnection
     Public ado_connection As New ADODB.Connection
-    ''' <summary>
-    ''' Customer and order ids are kept as strings and start empty rather than Nothing, so they can
-    ''' be compared or concatenated without a null check.
-    ''' </summary>
     Public current_cid As String = ""
     Public current_oid As String = ""
     Public automatic_search_on As Integer = 1
-    ''' <summary>
-    ''' VB array bounds are upper indices, so this holds 501 rows by 3 columns (0..500, 0..2), or
-    ''' 1503 entries. The elements start as Nothing, not as empty strings.
-    ''' </summary>
     Public language(500, 2) As String
-    ''' <summary>
-    ''' Same layout with 4 columns: 501 × 4 = 2004 entries, all Nothing until filled.
-    ''' </summary>
     Public properties(500, 3) As String
 #Region " Windows Form Designer generated code "
 
-    ''' <summary>
-    ''' MyBase.New must be the first statement in a VB constructor. InitializeComponent then
-    ''' creates the controls, so they exist even when Load cannot open the database.
-    ''' </summary>
+    ' The controls are made here, so they exist even when Load cannot open the database.
     Public Sub New()
         MyBase.New()
         InitializeComponent()
@@ -45,12 +22,6 @@ Partial Public Class Form1
     'Required by the Windows Form Designer
     Private components As System.ComponentModel.IContainer
 
-    ''' <summary>
-    ''' WithEvents means any handler that names one of these fields in a Handles clause is attached
-    ''' and detached automatically whenever the field is assigned. Replacing a control through its
-    ''' field moves those handlers to the new control. Friend lets other code in the same assembly
-    ''' reach the controls directly.
-    ''' </summary>
     Friend WithEvents find_customer As System.Windows.Forms.TextBox
     Friend WithEvents find_orders_txt As System.Windows.Forms.TextBox
     Friend WithEvents lbl_customers As System.Windows.Forms.Label
@@ -189,10 +160,6 @@ Partial Public Class Form1
     Friend WithEvents Label2 As System.Windows.Forms.Label
     Friend WithEvents paste_above As System.Windows.Forms.Button
     Friend WithEvents menu_setup_discounts As System.Windows.Forms.MenuItem
-    ''' <summary>
-    ''' Declared after the other price boxes (price, delivery amount, tax, total). Field order here
-    ''' says nothing about where it appears on screen or in any calculation.
-    ''' </summary>
     Friend WithEvents order_discount As System.Windows.Forms.TextBox
 
 #End Region
